@@ -112,7 +112,6 @@ Public Class Form1
             If LogowanieAutomatyczne() Then
 
 
-                Sesja = Login.CreateSession()
                 Dokumenty = Sesja.CreateObject("CDN.DokumentyHaMag", Nothing)
                 Dim dok As IDokumentHaMag
                 dok = Dokumenty.AddNew
@@ -179,9 +178,10 @@ Public Class Form1
             End If
 
         Catch ex As Exception
+            Form_Status_Dodaj_Opis("#CBłąd: " & ex.Message)
         End Try
 
-        ' Logout runs after a failed generation as well, because the Catch above swallows the
+        ' Logout runs after a failed generation as well, because the Catch above only reports the
         ' error.
         Wylogowanie()
 
@@ -200,7 +200,7 @@ Public Class Form1
 
         ' Column 1 is DGV_Dok_Check. The grid is read-only and edited only in code, so a click
         ' toggles the tick here.
-        If e.ColumnIndex = 1 Then
+        If e.ColumnIndex = 1 And e.RowIndex >= 0 Then
             DGV_Dok.Rows(e.RowIndex).Cells(1).Value = Not DGV_Dok.Rows(e.RowIndex).Cells(1).Value
         End If
 
@@ -256,6 +256,7 @@ Public Class Form1
     Public Sub Wylogowanie()
         Try
             Form_Status_Dodaj_Opis("Wylogowanie z Opt!my...")
+            Sesja = Nothing
             Login = Nothing
             Application.UnlockApp()
             Application = Nothing
@@ -272,7 +273,7 @@ Public Class Form1
                                    "CDN.TraNag INNER JOIN CDN.Kontrahenci ON CDN.TraNag.TrN_PodID = CDN.Kontrahenci.Knt_KntId", _
                                    IIf(filtr_dokumentow_dod.Trim <> "", filtr_dokumentow_dod.Trim & " and ", "") & _
                                    IIf(_Bufor, "", "(Trn_Bufor = 0) and ") & _
-                                   " (CDN.TraNag.TrN_DDfId IN (" & filtr_dokumentow_DDfID & ")) ", _
+                                   " (CDN.TraNag.TrN_DDfId IN (" & IIf(filtr_dokumentow_DDfID = "", "NULL", filtr_dokumentow_DDfID) & ")) ", _
                                    "CDN.TraNag.TrN_NumerPelny", False, 0)
 
         ' Only the designer columns appear, each bound through its DataPropertyName.

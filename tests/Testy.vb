@@ -100,6 +100,9 @@ Public Class Testy
         Kliknij(4, 0)
         Kliknij(1, 0)
         Assert.False(CBool(Okno.DGV_Dok.Rows(0).Cells(1).Value))
+        ' Windows raises CellClick for a header with row -1; Mono's grid never does, so the handler is called.
+        GetType(Form1).GetMethod("DGV_Dok_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
+            Okno, {Okno.DGV_Dok, New DataGridViewCellEventArgs(1, -1)})
     End Sub
 
     <Fact>
@@ -184,11 +187,14 @@ Public Class Testy
     End Sub
 
     <Fact>
-    Public Sub Generuj_ZlaFirma_Blad()
+    Public Sub Generuj_BrakKontrahentaLubZlaFirma_Blad()
         Otworz()
+        CType(Kontrolka("ComboBox1"), ComboBox).SelectedIndex = -1
+        CType(Kontrolka("Button_Generuj"), Button).PerformClick()
+        Assert.StartsWith("#CBłąd: ", Status(4))
         Rejestr_Zapisz("Serwer_Baza_Akronim", "CDN_Brak", False)
         CType(Kontrolka("Button_Generuj"), Button).PerformClick()
-        Assert.StartsWith("#CBłąd: ", Status(1))
+        Assert.StartsWith("#CBłąd: ", Status(8))
     End Sub
 
 End Class
