@@ -266,7 +266,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub Button_Odswiez_Dok_Click_1(sender As Object, e As System.EventArgs) Handles Button_Odswiez_Dok.Click
+    Private Sub Button_Odswiez_Dok_Click(sender As Object, e As System.EventArgs) Handles Button_Odswiez_Dok.Click
 
         Dim DT As DataTable = _
                      Tabela_Select("*, case TrN_Bufor when 0 then '' when 1 then'B' else 'A' end as Bufor", _
