@@ -117,8 +117,7 @@ Public Class Form1
                 dok = Dokumenty.AddNew
 
                 Dim DefinicjaDokumentu = Sesja.CreateObject("CDN.DefinicjeDokumentow").Item("DDf_Symbol='" & Rejestr_Odczytaj("Symbol dokumentu wynikowego", False) & "'")
-                Dim Numerator As New OP_KASBOLib.Numerator
-                Numerator = dok.Numerator
+                Dim Numerator As OP_KASBOLib.Numerator = dok.Numerator
                 Numerator.DefinicjaDokumentu = DefinicjaDokumentu
 
                 ' Rodzaj is the definition's class times 1000. For example, class 5 gives 5000.
