@@ -197,10 +197,10 @@ Public Class Form1
 
     Private Sub DGV_Dok_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV_Dok.CellClick
 
-        ' Column 1 is DGV_Dok_Check. The grid is read-only and edited only in code, so a click
-        ' toggles the tick here.
-        If e.ColumnIndex = 1 And e.RowIndex >= 0 Then
-            DGV_Dok.Rows(e.RowIndex).Cells(1).Value = Not DGV_Dok.Rows(e.RowIndex).Cells(1).Value
+        ' The grid is read-only and edited only in code, so a click in the tick column toggles the
+        ' tick here.
+        If e.ColumnIndex = DGV_Dok_Check.Index And e.RowIndex >= 0 Then
+            DGV_Dok.Rows(e.RowIndex).Cells(DGV_Dok_Check.Index).Value = Not DGV_Dok.Rows(e.RowIndex).Cells(DGV_Dok_Check.Index).Value
         End If
 
     End Sub
